@@ -126,9 +126,8 @@ Public NotInheritable Class Form2
 
     Private Sub TranslateWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles TranslateWorker.DoWork
         Dim text As String = InputTextBox.Text
-        ' CChar(vbCrLf) keeps only the carriage return, so every piece after the first starts with
-        ' the line feed.
-        Dim arr() As String = text.Split(CChar(vbCrLf))
+        ' Split at every line break, as Lines does: under Mono a typed line break is a lone line feed.
+        Dim arr() As String = text.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
         Dim newtext As String = ""
         ' The loop count comes from Lines, and each piece gets a "|" after it, including the last
         ' one.

@@ -82,7 +82,7 @@ Public Class Form4
         AppState.DragState = 0
     End Sub
 
-    Private Sub Form4_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub Form4_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown, RunLink.LinkClicked
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\update.zip") Then
             Dim mene As Double = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\update.zip").Length
             If mene < 4000000 Then
