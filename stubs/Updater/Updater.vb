@@ -3,7 +3,7 @@
 Module Updater
 
     Sub Main()
-        Console.WriteLine("updater started in " & AppDomain.CurrentDomain.BaseDirectory)
+        Console.WriteLine("updater started in " & Environment.CurrentDirectory)
     End Sub
 
 End Module
