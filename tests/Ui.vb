@@ -73,6 +73,16 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Presses the mouse on the window at (10,10), moves it to (15,12) and lets go, then moves on.
+    ''' </summary>
+    Public Sub Drag(ByVal window As Form)
+        Raise(window, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+        Raise(window, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 15, 12, 0))
+        Raise(window, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 15, 12, 0))
+        Raise(window, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 40, 40, 0))
+    End Sub
+
+    ''' <summary>
     ''' Lets the program handle its messages until the condition holds; fails after 20 seconds.
     ''' </summary>
     Public Sub WaitUntil(ByVal condition As Func(Of Boolean))
@@ -117,10 +127,10 @@ Friend Module Ui
         info.UseShellExecute = False
         info.RedirectStandardOutput = True
         Using child As Process = Process.Start(info)
-            Dim output As String = child.StandardOutput.ReadToEnd()
-            child.WaitForExit()
-            Assert.True(child.ExitCode = 0, output)
-            Return output
+            Dim output As Task(Of String) = child.StandardOutput.ReadToEndAsync()
+            If Not child.WaitForExit(60000) Then child.Kill()
+            Assert.True(child.WaitForExit(60000) AndAlso child.ExitCode = 0, output.Result)
+            Return output.Result
         End Using
     End Function
 

@@ -60,19 +60,23 @@ Public Class UpdateWindowTests
     Public Sub ABrokenUpdateFileIsReportedAndDeletedOnShowingAndOnTheRunLink()
         If BesideApp(NameOf(ABrokenUpdateFileIsReportedAndDeletedOnShowingAndOnTheRunLink)) IsNot Nothing Then Return
         File.WriteAllBytes(UpdateFile, New Byte(99) {})
-        Run(Sub()
-                Using answer As New Dialogs(DialogResult.OK)
-                    Dim window As New Form4
-                    window.Show()
-                    WaitUntil(Function() answer.Answered.Count = 1)
-                    Assert.False(File.Exists(UpdateFile))
-                    File.WriteAllBytes(UpdateFile, New Byte(99) {})
-                    Click(window.RunLink)
-                    Assert.Equal(2, answer.Answered.Count)
-                    Assert.False(File.Exists(UpdateFile))
-                    window.Dispose()
-                End Using
-            End Sub)
+        Try
+            Run(Sub()
+                    Using answer As New Dialogs(DialogResult.OK)
+                        Dim window As New Form4
+                        window.Show()
+                        WaitUntil(Function() answer.Answered.Count = 1)
+                        Assert.False(File.Exists(UpdateFile))
+                        File.WriteAllBytes(UpdateFile, New Byte(99) {})
+                        Click(window.RunLink)
+                        Assert.Equal(2, answer.Answered.Count)
+                        Assert.False(File.Exists(UpdateFile))
+                        window.Dispose()
+                    End Using
+                End Sub)
+        Finally
+            File.Delete(UpdateFile)
+        End Try
     End Sub
 
     <Fact>
@@ -119,10 +123,7 @@ Public Class UpdateWindowTests
                 Dim window As New Form4
                 window.Show()
                 Dim start As Point = window.Location
-                Raise(window, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
-                Raise(window, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 15, 12, 0))
-                Raise(window, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 15, 12, 0))
-                Raise(window, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 40, 40, 0))
+                Drag(window)
                 Assert.Equal(start + New Size(5, 2), window.Location)
                 window.Dispose()
             End Sub)
