@@ -34,7 +34,7 @@ Public NotInheritable Class Form2
         wc.Headers.Add("user-agent", "Mozilla/5.0 (Windows; U; Windows NT 5.1; en-US; rv:1.9.1.1) Gecko/20090718 Firefox/3.5.1")
         ' langFrom: language to translate FROM.
         ' langTo: language to translate TO.
-        Dim address As String = "http://translate.google.com/translate_t?hl=tr&ie=UTF-8&q=" & input & "&sl=" & langFrom & "&tl=" & langTo
+        Dim address As String = "http://translate.google.com/translate_t?hl=tr&ie=UTF-8&q=" & Uri.EscapeDataString(input) & "&sl=" & langFrom & "&tl=" & langTo
         ' Download source of translated web page to a string 
         Dim sURL As String = wc.DownloadString(address)
         ' Get the translated text from the web page of the translator
@@ -97,9 +97,8 @@ Public NotInheritable Class Form2
     End Sub
 
     Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' This lets DoWork read and set controls from the worker thread without raising
-        ' InvalidOperationException.
-        CheckForIllegalCrossThreadCalls = False
+        ' DoWork reaches the controls through Invoke, on this thread, so the check stays on.
+        CheckForIllegalCrossThreadCalls = True
         _comboFrom.SelectedItem = "Türkçe"
         _comboTo.SelectedItem = "English"
     End Sub
@@ -125,23 +124,24 @@ Public NotInheritable Class Form2
     End Sub
 
     Private Sub TranslateWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles TranslateWorker.DoWork
-        Dim text As String = InputTextBox.Text
+        Dim text As String = CStr(Invoke(Function() InputTextBox.Text))
         ' Split at every line break, as Lines does: under Mono a typed line break is a lone line feed.
         Dim arr() As String = text.Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
         Dim newtext As String = ""
         ' The loop count comes from Lines, and each piece gets a "|" after it, including the last
         ' one.
-        For f As Integer = 0 To InputTextBox.Lines.Length - 1
+        For f As Integer = 0 To CInt(Invoke(Function() InputTextBox.Lines.Length)) - 1
             newtext &= arr(f) & "|"
         Next
         ' The hidden box holds the joined text, and that text is what gets sent for translation.
-        JoinedTextBox.Text = newtext
-        Dim fromLang As String = Translator.LanguageEnumToIdentifier(_comboFrom.Text)
-        Dim toLang As String = Translator.LanguageEnumToIdentifier(_comboTo.Text)
+        Invoke(Sub() JoinedTextBox.Text = newtext)
+        Dim fromLang As String = Translator.LanguageEnumToIdentifier(CStr(Invoke(Function() _comboFrom.Text)))
+        Dim toLang As String = Translator.LanguageEnumToIdentifier(CStr(Invoke(Function() _comboTo.Text)))
         Try
             If AppState.IsConnected() Then
                 Try
-                    OutputTextBox.Text = Me.TranslateText(JoinedTextBox.Text, fromLang, toLang)
+                    Dim translated As String = Me.TranslateText(CStr(Invoke(Function() JoinedTextBox.Text)), fromLang, toLang)
+                    Invoke(Sub() OutputTextBox.Text = translated)
                     ModalBox.Close()
                 Catch ex As Exception
                     Dim d As String
@@ -153,28 +153,29 @@ Public NotInheritable Class Form2
                     d &= " " & vbLf
                     d &= "Please try again in a few minutes, (or if you select a different language). " & vbLf
                     ModalBox.Close()
-                    Dim result As MsgBoxResult = MsgBox(d, MsgBoxStyle.OkOnly)
+                    Dim result As MsgBoxResult = Invoke(Function() MsgBox(d, MsgBoxStyle.OkOnly))
                 Finally
-                    Me.Cursor = Cursors.Default
+                    Invoke(Sub() Me.Cursor = Cursors.Default)
                     ModalBox.Close()
                 End Try
             Else
                 ModalBox.Close()
-                Dim result As MsgBoxResult = MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
-                          "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly)
+                Dim result As MsgBoxResult = Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
+                          "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly))
             End If
         Catch ex As Exception
             ModalBox.Close()
-            Dim result As MsgBoxResult = MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
-                      "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly)
+            Dim result As MsgBoxResult = Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
+                      "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly))
         End Try
     End Sub
 
     Private Sub OutputTextBox_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles OutputTextBox.DoubleClick
         If OutputTextBox.Text.Length > 2 Then
-            Dim g As New Form3
-            g.TextBox1.Text = OutputTextBox.Text
-            Dim re As DialogResult = g.ShowDialog()
+            Using g As New Form3
+                g.TextBox1.Text = OutputTextBox.Text
+                Dim re As DialogResult = g.ShowDialog()
+            End Using
         End If
     End Sub
 

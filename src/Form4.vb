@@ -8,8 +8,8 @@ Public Class Form4
     Private Sub Form4_Closing(ByVal sender As Object, _
                            ByVal e As System.Windows.Forms.FormClosingEventArgs) _
                            Handles MyBase.FormClosing
-        If Downloader.IsBusy = True Then
-            Downloader.CancelAsync()
+        If updateClient IsNot Nothing AndAlso updateClient.IsBusy = True Then
+            updateClient.CancelAsync()
 
         End If
 
@@ -37,7 +37,7 @@ Public Class Form4
             Using zip1 As ZipFile = New ZipFile(Application.StartupPath & "\update.zip")
                 Dim e1 As ZipEntry
                 For Each e1 In zip1
-                    e1.Extract()
+                    e1.Extract(Application.StartupPath, ExtractExistingFileAction.OverwriteSilently)
                 Next
             End Using
             Dim r As DialogResult = MsgBox("فایل‌ آپدیت با موفقیت دانلود شد آیا مایل به نصب آن هستید؟", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "دایانا بانک لغت")
@@ -94,7 +94,7 @@ Public Class Form4
                     Using zip1 As ZipFile = New ZipFile(Application.StartupPath & "\update.zip")
                         Dim e1 As ZipEntry
                         For Each e1 In zip1
-                            e1.Extract(ExtractExistingFileAction.OverwriteSilently)
+                            e1.Extract(Application.StartupPath, ExtractExistingFileAction.OverwriteSilently)
                         Next
                     End Using
                     Dim p1 As Process
@@ -113,6 +113,7 @@ Public Class Form4
 
     Private Sub DownloadLink_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles DownloadLink.LinkClicked
 
+        If updateClient IsNot Nothing AndAlso updateClient.IsBusy Then Exit Sub
         updateClient = New WebClient
         ProgressBar.Visible = True 'enable visibility so it can be seen when the button is clicked
         AddHandler updateClient.DownloadProgressChanged, AddressOf OnClientDownloadProgressChanged 'add a DownloadProgressChanged event handler

@@ -25,10 +25,12 @@ Public Class TranslatorWindowTests
         Try
             Run(Sub()
                     Dim window As Form2 = ShowTranslator()
-                    window.InputTextBox.Text = "merhaba" & vbLf & "dünya"
+                    ' The worker must reach the controls through the window's thread.
+                    Control.CheckForIllegalCrossThreadCalls = True
+                    window.InputTextBox.Text = "merhaba & selam" & vbLf & "dünya"
                     Translate(window)
-                    Assert.Equal("merhaba|dünya|", window.JoinedTextBox.Text)
-                    Assert.Equal("[tr-en] merhaba|dünya|", window.OutputTextBox.Text)
+                    Assert.Equal("merhaba & selam|dünya|", window.JoinedTextBox.Text)
+                    Assert.Equal("[tr-en] merhaba & selam|dünya|", window.OutputTextBox.Text)
                     Assert.True(window.InputTextBox.Enabled)
                     window.Dispose()
                 End Sub)

@@ -3,9 +3,10 @@ Imports Ionic.Zip
 Public Class UpdateWindowTests
 
     Private Shared ReadOnly UpdateFile As String = Path.Combine(Application.StartupPath, "update.zip")
+    Private Shared ReadOnly ExtractedFile As String = Path.Combine(Application.StartupPath, "entry.bin")
 
     ''' <summary>
-    ''' A new working folder, where the update window extracts the entries.
+    ''' A new working folder, away from App.exe's, where the entries must not go.
     ''' </summary>
     Private Shared Function NewWorkingFolder() As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
@@ -34,6 +35,7 @@ Public Class UpdateWindowTests
         Dim working As String = NewWorkingFolder()
         Dim served As String = Path.Combine(working, "served.zip")
         MakeZip(served, 1000)
+        File.WriteAllBytes(ExtractedFile, New Byte(9) {})
         Dim server As Process = StartServer(served)
         Try
             Run(Sub()
@@ -45,13 +47,14 @@ Public Class UpdateWindowTests
                         WaitUntil(Function() answer.Answered.Count = 1)
                     End Using
                     Assert.Equal(File.ReadAllBytes(served), File.ReadAllBytes(UpdateFile))
-                    Assert.Equal(1000, New FileInfo(Path.Combine(working, "entry.bin")).Length)
+                    Assert.Equal(1000, New FileInfo(ExtractedFile).Length)
                     Assert.True(window.Visible)
                     window.Dispose()
                 End Sub)
         Finally
             server.Kill()
             File.Delete(UpdateFile)
+            File.Delete(ExtractedFile)
             Directory.Delete(working, True)
         End Try
     End Sub
@@ -98,9 +101,10 @@ Public Class UpdateWindowTests
                         Assert.False(window.Visible)
                     End Using
                 End Sub)
-            Assert.Equal(4000000, New FileInfo(Path.Combine(working, "entry.bin")).Length)
+            Assert.Equal(4000000, New FileInfo(ExtractedFile).Length)
         Finally
             File.Delete(UpdateFile)
+            File.Delete(ExtractedFile)
             Directory.Delete(working, True)
         End Try
     End Sub
