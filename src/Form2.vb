@@ -83,8 +83,8 @@ Public NotInheritable Class Form2
             InputTextBox.TextAlign = HorizontalAlignment.Left
             _comboFrom.SelectedIndex = 1
         End If
-        ' KeyPreview is set, so Enter (13) and Escape (27) work from any control.
-        If e.KeyCode = 13 Then
+        ' KeyPreview is set, so Enter and Escape work from any control.
+        If e.KeyCode = Keys.Enter Then
             If InputTextBox.Text = String.Empty Then
                 OutputTextBox.Text = "Enter text first."
                 Exit Sub
@@ -93,7 +93,7 @@ Public NotInheritable Class Form2
             ' RunWorkerAsync throws InvalidOperationException while an earlier run is still busy.
             TranslateWorker.RunWorkerAsync()
         End If
-        If e.KeyCode = 27 Then Close()
+        If e.KeyCode = Keys.Escape Then Close()
     End Sub
 
     Private Sub Form2_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -179,7 +179,7 @@ Public NotInheritable Class Form2
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TranslateButton.Click
+    Private Sub TranslateButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TranslateButton.Click
         If InputTextBox.Text = String.Empty Then
             OutputTextBox.Text = "Enter text first."
             Exit Sub
