@@ -60,26 +60,25 @@ Public NotInheritable Class Form2
     End Function
 
     Private Sub Form2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
-        Dim me1 As StringBuilder
-        Dim message As String
-        Dim method As Integer
-        me1 = New StringBuilder("00000000", 9)
+        Dim layoutName As StringBuilder
+        Dim languageName As String
+        layoutName = New StringBuilder("00000000", 9)
         ' The buffer holds the eight hex digits of the active layout plus a terminator. For
         ' example, "00000409" parses to &H409 = 1033, whose English name is "English (United
         ' States)", and the split below keeps "English".
-        method = GetKeyboardLayoutName(me1)
+        GetKeyboardLayoutName(layoutName)
         ' The low word of the layout name is the language id
-        message = CultureInfo.GetCultureInfo(Int32.Parse(me1.ToString(), _
+        languageName = CultureInfo.GetCultureInfo(Int32.Parse(layoutName.ToString(), _
             System.Globalization.NumberStyles.AllowHexSpecifier) And &HFFFF).EnglishName
-        Dim rx() As String = message.Split(CChar("("))
+        Dim nameParts() As String = languageName.Split(CChar("("))
         ' _comboFrom is Sorted, so indexes 0 and 1 are the first two names in alphabetical order,
         ' not in designer order. Once index 0 or 1 is chosen, its block runs again on every key
         ' press.
-        If rx(0).Trim = "English" Or _comboFrom.SelectedIndex = 0 Then
+        If nameParts(0).Trim = "English" Or _comboFrom.SelectedIndex = 0 Then
             InputTextBox.TextAlign = HorizontalAlignment.Right
             _comboFrom.SelectedIndex = 0
         End If
-        If rx(0).Trim = "Türkçe" Or _comboFrom.SelectedIndex = 1 Then
+        If nameParts(0).Trim = "Türkçe" Or _comboFrom.SelectedIndex = 1 Then
             InputTextBox.TextAlign = HorizontalAlignment.Left
             _comboFrom.SelectedIndex = 1
         End If
