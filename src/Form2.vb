@@ -152,19 +152,19 @@ Public NotInheritable Class Form2
                     d &= " " & vbLf
                     d &= "Please try again in a few minutes, (or if you select a different language). " & vbLf
                     ModalBox.Close()
-                    Dim result As MsgBoxResult = Invoke(Function() MsgBox(d, MsgBoxStyle.OkOnly))
+                    Invoke(Function() MsgBox(d, MsgBoxStyle.OkOnly))
                 Finally
                     Invoke(Sub() Me.Cursor = Cursors.Default)
                     ModalBox.Close()
                 End Try
             Else
                 ModalBox.Close()
-                Dim result As MsgBoxResult = Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
+                Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
                           "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly))
             End If
         Catch ex As Exception
             ModalBox.Close()
-            Dim result As MsgBoxResult = Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
+            Invoke(Function() MsgBox("No internet connection may be available.  To use the Internet translation feature, you must have broadband or dial-up connectivity." & vbLf & _
                       "First check to make sure you do have internet connectivity before trying the translation function.", MsgBoxStyle.OkOnly))
         End Try
     End Sub
@@ -173,7 +173,7 @@ Public NotInheritable Class Form2
         If OutputTextBox.Text.Length > 2 Then
             Using g As New Form3
                 g.TextBox1.Text = OutputTextBox.Text
-                Dim re As DialogResult = g.ShowDialog()
+                g.ShowDialog()
             End Using
         End If
     End Sub
@@ -195,6 +195,6 @@ Public NotInheritable Class Form2
         ' SAPI rates range from -10 to 10, and 0 is normal speed. Speak with default flags blocks
         ' until speaking ends.
         vox.Rate = speed
-        Dim streamNumber As Integer = vox.Speak(InputTextBox.Text)
+        vox.Speak(InputTextBox.Text)
     End Sub
 End Class

@@ -17,11 +17,7 @@ Public Class Form4
     Private Sub OnClientDownloadProgressChanged(ByVal sender As Object, _
             ByVal e As System.Net.DownloadProgressChangedEventArgs)
 
-        Dim totalsize As Long = e.TotalBytesToReceive
-        Dim receivedsize As Long = e.BytesReceived
-        Dim percentPro As Integer = e.ProgressPercentage
-
-        ProgressBar.Value = CInt(percentPro)
+        ProgressBar.Value = e.ProgressPercentage
     End Sub
 
     Private Sub OnClientDownloadCompleted(ByVal sender As Object, _
@@ -46,9 +42,8 @@ Public Class Form4
                 MessageLabel.Text = "نصب فایل آپدیت"
                 Threading.Thread.Sleep(1000)
 
-                Dim p1 As Process
-                p1 = Process.Start(Application.StartupPath & "\resources\updater.exe")
-                Dim s As MsgBoxResult = MsgBox("در حال اجرای فایل آپدیت لطفا صبر کنید")
+                Process.Start(Application.StartupPath & "\resources\updater.exe")
+                MsgBox("در حال اجرای فایل آپدیت لطفا صبر کنید")
                 Application.Exit()
             End If
         End If
@@ -86,7 +81,7 @@ Public Class Form4
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\update.zip") Then
             Dim mene As Double = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\update.zip").Length
             If mene < 4000000 Then
-                Dim p As MsgBoxResult = MsgBox("فایل آپدیت در پوشه برنامه شما وجود دارد اما این فایل دچار خطا شده لذا فایل مورد نظر از پوشه برنامه پاک شد لطفا مجدد تلاش کنید", MsgBoxStyle.Critical)
+                MsgBox("فایل آپدیت در پوشه برنامه شما وجود دارد اما این فایل دچار خطا شده لذا فایل مورد نظر از پوشه برنامه پاک شد لطفا مجدد تلاش کنید", MsgBoxStyle.Critical)
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\update.zip")
             Else
                 Dim r As DialogResult = MsgBox("فایل آپدیت در پوشه برنامه شما وجود دارد آیا میخواهید نسبت به نصب آن اقدام کنید؟", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation, "دایانا بانک لغت")
@@ -97,9 +92,8 @@ Public Class Form4
                             e1.Extract(Application.StartupPath, ExtractExistingFileAction.OverwriteSilently)
                         Next
                     End Using
-                    Dim p1 As Process
-                    p1 = Process.Start(Application.StartupPath & "\resources\updater.exe")
-                    Dim s As MsgBoxResult = MsgBox("در حال اجرای فایل آپدیت لطفا صبر کنید")
+                    Process.Start(Application.StartupPath & "\resources\updater.exe")
+                    MsgBox("در حال اجرای فایل آپدیت لطفا صبر کنید")
                     Application.Exit()
                 End If
             End If
