@@ -79,8 +79,8 @@ Public Class Form4
 
     Private Sub Form4_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown, RunLink.LinkClicked
         If My.Computer.FileSystem.FileExists(Application.StartupPath & "\update.zip") Then
-            Dim mene As Double = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\update.zip").Length
-            If mene < 4000000 Then
+            Dim fileSize As Long = My.Computer.FileSystem.GetFileInfo(Application.StartupPath & "\update.zip").Length
+            If fileSize < 4000000 Then
                 MsgBox("فایل آپدیت در پوشه برنامه شما وجود دارد اما این فایل دچار خطا شده لذا فایل مورد نظر از پوشه برنامه پاک شد لطفا مجدد تلاش کنید", MsgBoxStyle.Critical)
                 My.Computer.FileSystem.DeleteFile(Application.StartupPath & "\update.zip")
             Else
