@@ -36,27 +36,27 @@ Public NotInheritable Class Form2
         ' langTo: language to translate TO.
         Dim address As String = "http://translate.google.com/translate_t?hl=tr&ie=UTF-8&q=" & Uri.EscapeDataString(input) & "&sl=" & langFrom & "&tl=" & langTo
         ' Download source of translated web page to a string 
-        Dim sURL As String = wc.DownloadString(address)
+        Dim page As String = wc.DownloadString(address)
         ' Get the translated text from the web page of the translator
-        sURL = sURL.Substring(sURL.IndexOf("target=" & """" & "_top" & """" & ">") + 9)
+        page = page.Substring(page.IndexOf("target=" & """" & "_top" & """" & ">") + 9)
         ' Adding 5 keeps the closing "</li>" in the fragment.
-        sURL = sURL.Remove(sURL.IndexOf("</li>") + 5)
+        page = page.Remove(page.IndexOf("</li>") + 5)
         ' Remove all other HTML: take the text between "<" and ">"
         Dim reg_exp As New System.Text.RegularExpressions.Regex("<")
         ' Each loop pass consumes one tag, so the loop runs one time fewer than the count of "<".
-        Dim results As Integer = reg_exp.Matches(sURL).Count
-        Dim dt As String = ""
+        Dim results As Integer = reg_exp.Matches(page).Count
+        Dim text As String = ""
         For i As Integer = 1 To results - 1
-            Dim s As String = sURL.Substring(sURL.IndexOf("<") + 1)
+            Dim s As String = page.Substring(page.IndexOf("<") + 1)
             s = s.Remove(s.IndexOf(">"))
             ' This drops the tag name up to the first space. With no space, IndexOf gives -1 and
             ' the whole tag text is kept.
             s = s.Substring(s.IndexOf(" ") + 1)
-            sURL = sURL.Substring(sURL.IndexOf(">") + 1)
+            page = page.Substring(page.IndexOf(">") + 1)
             ' change "<br>" to a new line character
-            dt = (dt & s).Replace("<br>", vbLf)
+            text = (text & s).Replace("<br>", vbLf)
         Next
-        Return dt.Replace(")</span", "")
+        Return text.Replace(")</span", "")
     End Function
 
     Private Sub Form2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyUp
